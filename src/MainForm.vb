@@ -228,7 +228,7 @@ Public Class MainForm
 
         If Me.USSDDialogTextBox.InvokeRequired Then
             Dim d As New SetTextCallback(AddressOf SetText)
-            Me.Invoke(d, New Object() {[value]})
+            Me.USSDDialogTextBox.Invoke(d, New Object() {[value]})
         Else
 
             If InStr([value], "^RSSI:") <> 0 Then ' Искать строку с "^RSSI:" в строке Value в
