@@ -13,4 +13,76 @@ Public Class MainFormTests
         Assert.Equal(3, form.TabControl1.SelectedIndex)
         Assert.Equal("Порт недоступен", form.StatusBar1.Text)
     End Sub
+
+    <Fact>
+    Public Sub StartWithModemListsUnreadMessage()
+        Dim form As MainForm = Start("COM9", Sim, Nothing)
+
+        Assert.True(form.SerialPort1.IsOpen)
+        Assert.True(WaitFor(Function() form.NewSMSPictureBox.Visible))
+        Assert.Equal("Получены новые сообщения", form.StatusBar1.Text)
+        Assert.Equal(0, form.TabControl1.SelectedIndex)
+    End Sub
+
+    <Fact>
+    Public Sub SettingsOpenTheChosenPort()
+        Dim form As MainForm = Start("COM5", Sim, Nothing, "OK")
+        Assert.Equal(3, form.TabControl1.SelectedIndex)
+
+        form.SettingsNumberPortComboBox.SelectedIndex = form.SettingsNumberPortComboBox.Items.IndexOf("COM5")
+        form.SettingsBaudRatePortComboBox.SelectedIndex = form.SettingsBaudRatePortComboBox.Items.IndexOf("38400")
+        Assert.Empty(Answer(AddressOf form.SettingsButton.PerformClick))
+
+        Assert.True(form.SerialPort1.IsOpen)
+        Assert.Equal("COM5", form.SerialPort1.PortName)
+        Assert.Equal(38400, form.SerialPort1.BaudRate)
+        Assert.Equal(0, form.TabControl1.SelectedIndex)
+        Assert.True(WaitFor(Function() form.StatusBar1.Text = "Получены новые сообщения"))
+    End Sub
+
+    <Fact>
+    Public Sub AtCommandFromDirectoryGetsModemReply()
+        Dim form As MainForm = Start("COM9", Nothing, Nothing)
+
+        form.ATHelpComboBox.SelectedIndex = 0
+        Assert.Equal("AT", form.SendUSSDRequestTextBox.Text)
+        form.SendUSSDButton.PerformClick()
+
+        Assert.True(WaitFor(Function() form.USSDDialogTextBox.Text.EndsWith("Отправлено: AT" & vbCrLf & "Получено: OK" & vbCrLf)))
+    End Sub
+
+    <Fact>
+    Public Sub UssdRequestIsPackedAndReplyDecoded()
+        Dim form As MainForm = Start("COM9", Nothing, Nothing)
+
+        form.USSDHelpComboBox.SelectedIndex = 0
+        Assert.Equal("AT+CUSD=1,AA180C3602,15", form.SendUSSDRequestTextBox.Text)
+        form.SendUSSDButton.PerformClick()
+
+        Assert.True(WaitFor(Function() form.USSDDialogTextBox.Text.EndsWith("Получено: OK" & vbCrLf & "*100#")))
+    End Sub
+
+    <Fact>
+    Public Sub SignalStrengthReportFillsProgressBar()
+        Dim form As MainForm = Start("COM9", Nothing, "18")
+
+        Assert.True(WaitFor(Function() form.ProgressBar1.Value = 58))
+        Assert.Equal("Мощность сигнала: 58%", form.StatusBar1.Text)
+    End Sub
+
+    <Fact>
+    Public Sub StopClosesPortAndCleansOnYes()
+        Dim form As MainForm = Start("COM9", Nothing, "18")
+        form.USSDRequestTextBox.Text = "*100#"
+        Assert.True(WaitFor(Function() form.ProgressBar1.Value = 58))
+
+        Assert.Equal({"Очистить форму?"}, Answer(AddressOf form.StopButton.PerformClick, "Yes"))
+
+        Assert.False(form.SerialPort1.IsOpen)
+        Assert.Equal("", form.USSDRequestTextBox.Text)
+        Assert.Equal("", form.SendUSSDRequestTextBox.Text)
+        Assert.Equal("", form.USSDDialogTextBox.Text)
+        Assert.Equal(0, form.ProgressBar1.Value)
+        Assert.Equal("Порт закрыт", form.StatusBar1.Text)
+    End Sub
 End Class
