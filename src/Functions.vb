@@ -22,7 +22,8 @@ Module Functions
             ' do not fit in 7 bits.
             sBin &= Functions.GetBin(Asc(Mid(sSource, i, 1)))
         Next
-        For i As Integer = 1 To Len(sSource)
+        ' Eight characters fill exactly seven octets, so a full group of 8 makes one octet fewer.
+        For i As Integer = 1 To Len(sSource) - Len(sSource) \ 8
             sResult &= Functions.PDUCode(sBin, i, 7)
         Next
         For i As Integer = 1 To Len(sResult) Step 4

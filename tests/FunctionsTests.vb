@@ -42,5 +42,7 @@ Public Class FunctionsTests
     <Fact>
     Public Sub UssdRequestPackedInSevenBits()
         Assert.Equal("AA180C3602", Request("*100#"))
+        Assert.Equal("AA180CA682C546", Request("*100*01#"))
+        Assert.Equal("AA184CA68AC966B49AED3602", Request("*102*1234567#"))
     End Sub
 End Class

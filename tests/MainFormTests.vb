@@ -60,6 +60,12 @@ Public Class MainFormTests
         form.SendUSSDButton.PerformClick()
 
         Assert.True(WaitFor(Function() form.USSDDialogTextBox.Text.EndsWith("Получено: OK" & vbCrLf & "*100#")))
+
+        form.USSDRequestTextBox.Text = "*100*01#"
+        Assert.Equal("AT+CUSD=1,AA180CA682C546,15", form.SendUSSDRequestTextBox.Text)
+        form.SendUSSDButton.PerformClick()
+
+        Assert.True(WaitFor(Function() form.USSDDialogTextBox.Text.EndsWith("Получено: OK" & vbCrLf & "*100*01#")))
     End Sub
 
     <Fact>
