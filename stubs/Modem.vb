@@ -59,7 +59,7 @@ Friend Class Modem
             replies.Add("Stand-in GSM modem" & vbCrLf & "OK" & vbCrLf)
         ElseIf args.Length = 3 AndAlso args(0) = "AT+CUSD=1" AndAlso args(2) = "15" AndAlso IsHex(args(1)) Then
             replies.Add("OK" & vbCrLf)
-            replies.Add("+CUSD: 0,""" & ToUcs2(Unpack7Bit(args(1))) & """,72" & vbCrLf)
+            replies.Add("+CUSD: 0,""" & Encodetextsms(Unpack7Bit(args(1))) & """,72" & vbCrLf)
         ElseIf line.StartsWith("AT+CMGL=") AndAlso Integer.TryParse(line.Substring(8), value) Then
             replies.Add(List(value.ToString()))
         ElseIf line.StartsWith("AT+CMGD=") AndAlso Integer.TryParse(line.Substring(8), value) AndAlso value >= 1 AndAlso value <= stored.Count AndAlso stored(value - 1) IsNot Nothing Then
@@ -87,26 +87,17 @@ Friend Class Modem
         Return reply & "OK" & vbCrLf
     End Function
 
-    ' Decodes an SMS-SUBMIT with no validity period and UCS2 text, as the program sends it; the
-    ' network delivers a class 0 message (coding 18) as a flash message.
+    ' Decodes an SMS-SUBMIT with no validity period and UCS2 text, as the program sends it, with
+    ' the decoders of Functions; the network delivers a class 0 message (coding 18) as a flash one.
     Private Function Submit(ByVal pdu As String, ByVal octets As Integer) As String
         pdu = pdu.Trim()
         If Not IsHex(pdu) Then Return "ERROR" & vbCrLf
         Dim tpdu As String = pdu.Substring(2 + Convert.ToInt32(pdu.Substring(0, 2), 16) * 2)
         If tpdu.Length <> octets * 2 Then Return "ERROR" & vbCrLf
-        Dim digits As Integer = Convert.ToInt32(tpdu.Substring(4, 2), 16)
-        Dim swapped As String = tpdu.Substring(8, ((digits + 1) \ 2) * 2)
-        Dim number As String = ""
-        For i As Integer = 0 To swapped.Length - 1 Step 2
-            number &= swapped.Substring(i + 1, 1) & swapped.Substring(i, 1)
-        Next
-        Dim rest As String = tpdu.Substring(8 + swapped.Length)
-        Dim coding As String = rest.Substring(2, 2)
-        Dim text As String = ""
-        For i As Integer = 6 To 6 + Convert.ToInt32(rest.Substring(4, 2), 16) * 2 - 1 Step 4
-            text &= ChrW(Convert.ToInt32(rest.Substring(i, 4), 16))
-        Next
-        Console.WriteLine(If(coding = "18", "Flash ", "") & "SMS to " & number.Replace("F", "") & ": " & text)
+        Dim number As String = decodphone(tpdu.Substring(4))
+        Dim rest As String = tpdu.Substring(8 + ((Convert.ToInt32(tpdu.Substring(4, 2), 16) + 1) \ 2) * 2)
+        Dim text As String = decodingAnsver(rest.Substring(6), Convert.ToInt32(rest.Substring(4, 2), 16) * 2)
+        Console.WriteLine(If(rest.Substring(2, 2) = "18", "Flash ", "") & "SMS to " & number & ": " & text)
         reference += 1
         Return "+CMGS: " & reference & vbCrLf & "OK" & vbCrLf
     End Function
@@ -128,13 +119,5 @@ Friend Class Modem
             text &= ChrW(code)
         Next
         Return text.TrimEnd(ChrW(0))
-    End Function
-
-    Private Shared Function ToUcs2(ByVal text As String) As String
-        Dim hex As String = ""
-        For Each c As Char In text
-            hex &= AscW(c).ToString("X4")
-        Next
-        Return hex
     End Function
 End Class
