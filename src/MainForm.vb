@@ -5,6 +5,7 @@ Public Class MainForm
 
 #Region "------ Переменные ------"
     Private Delegate Sub SetTextCallback(ByVal [value] As String)
+    Private SMSListPart As String = "" ' Начало списка СМС, пришедшее без конца (OK)
 #End Region
 
 #Region "------ Открытие приложения ------"
@@ -327,6 +328,12 @@ Public Class MainForm
     End Sub
 
     Private Sub ListSMS(ByVal SMSStr As String)
+
+        ' Список может прийти по частям: копим его, пока не придёт OK в конце
+        If SMSListPart <> "" Or InStr(SMSStr, "+CMGL:") <> 0 Then SMSListPart &= SMSStr
+        If InStr(SMSListPart, vbCrLf & "OK" & vbCrLf) = 0 Then Exit Sub
+        SMSStr = SMSListPart
+        SMSListPart = ""
 
         If InStr(SMSStr, "+CMGL:") = 0 Then ' Провека
             Exit Sub

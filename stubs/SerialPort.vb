@@ -84,15 +84,20 @@ Namespace Global.System.IO.Ports
         End Sub
 
         ' One worker thread raises DataReceived once a reply, in order, and the next only after
-        ' the handler of the previous one has returned, so that no read mixes two replies.
+        ' the handler of the previous one has returned, so that no read mixes two replies. With
+        ' the setting MODEM_LINES, it raises it once a line, as a real line may split a reply.
         Private Sub Deliver(ByVal queue As Object)
             Dim pending As BlockingCollection(Of String) = CType(queue, BlockingCollection(Of String))
             For Each answer As String In pending.GetConsumingEnumerable()
-                If pending IsNot replies Then Exit For
-                For Each c As Char In answer
-                    received.Enqueue(c)
+                Dim pieces() As String = {answer}
+                If Environment.GetEnvironmentVariable("MODEM_LINES") <> "" Then pieces = Text.RegularExpressions.Regex.Split(answer, "(?<=\n)(?=.)", Text.RegularExpressions.RegexOptions.Singleline)
+                For Each piece As String In pieces
+                    If pending IsNot replies Then Exit For
+                    For Each c As Char In piece
+                        received.Enqueue(c)
+                    Next
+                    RaiseEvent DataReceived(Me, New SerialDataReceivedEventArgs())
                 Next
-                RaiseEvent DataReceived(Me, New SerialDataReceivedEventArgs())
             Next
         End Sub
     End Class
