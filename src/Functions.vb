@@ -62,7 +62,7 @@ Module Functions
                 Bin = 1 & Bin
             End If
         Loop
-        Do Until Len(Bin) = 7
+        Do Until Len(Bin) >= 7
             Bin = "0" & Bin
         Loop
         Return Bin

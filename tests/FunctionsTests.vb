@@ -44,5 +44,14 @@ Public Class FunctionsTests
         Assert.Equal("AA180C3602", Request("*100#"))
         Assert.Equal("AA180CA682C546", Request("*100*01#"))
         Assert.Equal("AA184CA68AC966B49AED3602", Request("*102*1234567#"))
+
+        ' A letter above code 127, as a Russian letter is in the Russian code page, does not hang.
+        Dim packed As String = Nothing
+        Dim packing As New Threading.Thread(Sub() packed = Request("*100#Б"))
+        packing.CurrentCulture = New Globalization.CultureInfo("ru-RU")
+        packing.IsBackground = True
+        packing.Start()
+        Assert.True(packing.Join(5000))
+        Assert.StartsWith("AA180C36", packed)
     End Sub
 End Class
