@@ -116,6 +116,7 @@ Public Class MainForm
     Private Sub Dial(ByVal USSDRequest As String)
         ' Посылает запрос на COM-порт
         Dim sSend As String
+        If SerialPort1.IsOpen = False Then Exit Sub ' Порт закрыт - запрос не отправить
 
         sSend = USSDRequest & Chr(13) ' Подря AT-команда + возрат каретки Chr(13)
 

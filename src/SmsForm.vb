@@ -46,6 +46,10 @@ Public Class SmsForm
     Private Sub SendSMSButton_Click(ByVal sender As Object, ByVal e As EventArgs) Handles SendSMSButton.Click
         Dim stringsms As String
         Dim p As Double
+        If MainForm.SerialPort1.IsOpen = False Then ' Порт закрыт - сообщение не отправить
+            MsgBox("Порт закрыт, сообщение не отправлено", MsgBoxStyle.Exclamation)
+            Exit Sub
+        End If
 
         ' The plus is dropped before encoding and before the length count below, since both use
         ' the digits alone.

@@ -12,6 +12,17 @@ Public Class MainFormTests
         Assert.Equal("Автоменеджер", form.Text)
         Assert.Equal(3, form.TabControl1.SelectedIndex)
         Assert.Equal("Порт недоступен", form.StatusBar1.Text)
+
+        ' The jobs that write to the missing port report it and go on.
+        form.TabControl1.SelectedIndex = 1
+        form.NewSMSButton.PerformClick()
+        Dim sms As SmsForm = Automanager.My.MyProject.Forms.SmsForm
+        sms.SendSMSPhoneTextBox.Text = "79031234567"
+        sms.SendSMSTextBox.Text = "Тест"
+        Assert.Equal({"Порт закрыт, сообщение не отправлено"}, Answer(AddressOf sms.SendSMSButton.PerformClick, "OK"))
+        Assert.True(sms.Visible)
+        sms.CancelSMSButton.PerformClick()
+        Assert.StartsWith("Порт, выбранный по умолчанию, недоступен.", Answer(AddressOf form.InSMSButton.PerformClick, "OK").Single())
     End Sub
 
     <Fact>
