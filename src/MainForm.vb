@@ -240,10 +240,11 @@ Public Class MainForm
                 StatusBar1.Text = "Мощность сигнала: " & RSSI([value]) & "%" 'Мощность сигнала отображаемая в процентах
             End If
 
-            ' A chunk containing "^" goes no further, including any other text received in the
-            ' same chunk. The RSSI check therefore has to come before this line.
+            ' Each "^" line, up to its end, is cut from the chunk, and a chunk with nothing else goes
+            ' no further. The RSSI check therefore has to come before this line.
             If InStr([value], "^") <> 0 Then ' Оцениваем строки ^RSSI: и другие команды - не выводим их в диалоговое окно
-                Exit Sub
+                [value] = System.Text.RegularExpressions.Regex.Replace([value], "\^[^\r\n]*(\r\n)?", "")
+                If [value].Trim() = "" Then Exit Sub
             End If
 
             ' Moves the caret to the end of the text.
@@ -397,6 +398,7 @@ Public Class MainForm
 
                 Catch ex As Exception
                     MsgBox("Ошибка загрузки короткого СМС" & vbCrLf & ex.Message, MsgBoxStyle.Exclamation)
+                    Continue For ' Без телефона, даты и индекса в список не добавляем
                 End Try
 
             Else
@@ -413,6 +415,7 @@ Public Class MainForm
 
                 Catch ex As Exception
                     MsgBox("Ошибка загрузки длинного СМС" & vbCrLf & ex.Message, MsgBoxStyle.Exclamation)
+                    Continue For ' Без телефона, даты и индекса в список не добавляем
                 End Try
 
             End If
