@@ -297,6 +297,8 @@ Public Class MainForm
 #Region "------ Код ответственный за раздел SMS ------"
     Private Sub InSMSButton_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles InSMSButton.Click
         RezSMSListView.Items.Clear() 'Очищаем лист перед выводом списка SMS
+        DelSMSButton.Visible = False ' Выбранного сообщения в листе больше нет
+        ReplySMSButton.Visible = False
         If SerialPort1.IsOpen = False Then
             StartUpPort()
             StatusBar1.Text = "Отправляем запрос на чтение СМС сообщений"

@@ -66,6 +66,13 @@ Public Class SmsTests
         Assert.Equal({"Удаляем сообщение № 3 ?"}, Answer(AddressOf form.DelSMSButton.PerformClick, "OK"))
         Assert.True(WaitFor(Function() form.RezSMSListView.Items.Count = 2))
         Assert.Equal({"1", "2"}, form.RezSMSListView.Items.Cast(Of ListViewItem)().Select(Function(i) i.SubItems(3).Text))
+
+        ' Listing again drops the chosen message, and with it delete and reply.
+        Choose(form, 0)
+        form.InSMSButton.PerformClick()
+        Assert.True(WaitFor(Function() form.RezSMSListView.Items.Count = 2))
+        Assert.False(form.DelSMSButton.Visible)
+        Assert.False(form.ReplySMSButton.Visible)
     End Sub
 
     <Fact>
