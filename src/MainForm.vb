@@ -6,6 +6,7 @@ Public Class MainForm
 #Region "------ Переменные ------"
     Private Delegate Sub SetTextCallback(ByVal [value] As String)
     Private SMSListPart As String = "" ' Начало списка СМС, пришедшее без конца (OK)
+    Private LinePart As String = "" ' Начало строки, пришедшее без конца (CR LF)
 #End Region
 
 #Region "------ Открытие приложения ------"
@@ -232,6 +233,11 @@ Public Class MainForm
             Dim d As New SetTextCallback(AddressOf SetText)
             Me.USSDDialogTextBox.Invoke(d, New Object() {[value]})
         Else
+            ' Строка может прийти по частям: копим её до конца (CR LF)
+            LinePart &= [value]
+            If Not LinePart.EndsWith(vbCrLf) Then Exit Sub
+            [value] = LinePart
+            LinePart = ""
 
             If InStr([value], "^RSSI:") <> 0 Then ' Искать строку с "^RSSI:" в строке Value в
                 ' ProgressBar1 keeps its default 0–100 range, so RSSI must return a value within

@@ -20,9 +20,11 @@ Namespace Global.System.IO.Ports
         Public Property BaudRate As Integer = 9600
 
         Private modem As Global.Automanager.Modem
-        ' The modem's replies waiting to be raised, one DataReceived each; Nothing while closed.
+        ' The modem's replies waiting to be raised, one DataReceived each (or each piece, below);
+        ' Nothing while closed.
         Private replies As BlockingCollection(Of String)
         Private ReadOnly received As New ConcurrentQueue(Of Char)
+        Private chunk As Integer
 
         Public Sub New(ByVal container As IContainer)
             container.Add(Me)
@@ -44,6 +46,7 @@ Namespace Global.System.IO.Ports
             If IsOpen Then Throw New InvalidOperationException("The port is already open.")
             If Array.IndexOf(GetPortNames(), PortName) < 0 Then Throw New IOException("The port '" & PortName & "' does not exist.")
             If modem Is Nothing Then modem = New Global.Automanager.Modem()
+            Integer.TryParse(Environment.GetEnvironmentVariable("MODEM_CHUNK"), chunk)
             replies = New BlockingCollection(Of String)
             Dim worker As New Threading.Thread(AddressOf Deliver)
             worker.IsBackground = True
@@ -85,15 +88,15 @@ Namespace Global.System.IO.Ports
 
         ' One worker thread raises DataReceived once a reply, in order, and the next only after
         ' the handler of the previous one has returned, so that no read mixes two replies. With
-        ' the setting MODEM_LINES, it raises it once a line, as a real line may split a reply.
+        ' the setting MODEM_CHUNK, it raises it once a piece of that many characters, as a real
+        ' line may split a reply anywhere.
         Private Sub Deliver(ByVal queue As Object)
             Dim pending As BlockingCollection(Of String) = CType(queue, BlockingCollection(Of String))
             For Each answer As String In pending.GetConsumingEnumerable()
-                Dim pieces() As String = {answer}
-                If Environment.GetEnvironmentVariable("MODEM_LINES") <> "" Then pieces = Text.RegularExpressions.Regex.Split(answer, "(?<=\n)(?=.)", Text.RegularExpressions.RegexOptions.Singleline)
-                For Each piece As String In pieces
+                Dim size As Integer = If(chunk > 0, chunk, answer.Length)
+                For first As Integer = 0 To answer.Length - 1 Step size
                     If pending IsNot replies Then Exit For
-                    For Each c As Char In piece
+                    For Each c As Char In answer.Substring(first, Math.Min(size, answer.Length - first))
                         received.Enqueue(c)
                     Next
                     RaiseEvent DataReceived(Me, New SerialDataReceivedEventArgs())

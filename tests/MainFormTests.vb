@@ -62,9 +62,11 @@ Public Class MainFormTests
         Assert.True(WaitFor(Function() form.USSDDialogTextBox.Text.EndsWith("Отправлено: AT" & vbCrLf & "Получено: OK" & vbCrLf)))
     End Sub
 
-    <Fact>
-    Public Sub UssdRequestIsPackedAndReplyDecoded()
-        Dim form As MainForm = Start("COM9", Nothing, Nothing)
+    <Theory>
+    <InlineData(0)>
+    <InlineData(5)>
+    Public Sub UssdRequestIsPackedAndReplyDecoded(ByVal piece As Integer)
+        Dim form As MainForm = InPieces(piece, Function() Start("COM9", Nothing, Nothing))
 
         form.USSDHelpComboBox.SelectedIndex = 0
         Assert.Equal("AT+CUSD=1,AA180C3602,15", form.SendUSSDRequestTextBox.Text)
@@ -79,9 +81,11 @@ Public Class MainFormTests
         Assert.True(WaitFor(Function() form.USSDDialogTextBox.Text.EndsWith("Получено: OK" & vbCrLf & "*100*01#")))
     End Sub
 
-    <Fact>
-    Public Sub SignalStrengthReportFillsProgressBar()
-        Dim form As MainForm = Start("COM9", Nothing, "18")
+    <Theory>
+    <InlineData(0)>
+    <InlineData(5)>
+    Public Sub SignalStrengthReportFillsProgressBar(ByVal piece As Integer)
+        Dim form As MainForm = InPieces(piece, Function() Start("COM9", Nothing, "18"))
 
         Assert.True(WaitFor(Function() form.ProgressBar1.Value = 58))
         Assert.Equal("Мощность сигнала: 58%", form.StatusBar1.Text)

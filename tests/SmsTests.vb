@@ -24,17 +24,10 @@ Public Class SmsTests
     End Function
 
     <Theory>
-    <InlineData(False)>
-    <InlineData(True)>
-    Public Sub InboxListsReadMessagesDecoded(ByVal lineByLine As Boolean)
-        ' A real serial line may hand the list on in pieces, here a line at a time.
-        Environment.SetEnvironmentVariable("MODEM_LINES", If(lineByLine, "1", Nothing))
-        Dim form As MainForm
-        Try
-            form = OpenInbox()
-        Finally
-            Environment.SetEnvironmentVariable("MODEM_LINES", Nothing)
-        End Try
+    <InlineData(0)>
+    <InlineData(5)>
+    Public Sub InboxListsReadMessagesDecoded(ByVal piece As Integer)
+        Dim form As MainForm = InPieces(piece, AddressOf OpenInbox)
 
         Assert.Equal({"Привет! Как дела?", "79031234567", "14-12-2026 09:30:00( 67)", "1"}, Row(form.RezSMSListView.Items(0)))
         Assert.Equal({"Баланс: 150 руб.", "79261112233", "10-12-2026 18:05:42( 67)", "2"}, Row(form.RezSMSListView.Items(1)))

@@ -57,6 +57,19 @@ Friend Module Ui
         Return texts
     End Function
 
+    ''' <summary>
+    ''' Runs the action, which starts the program, with the stand-in line handing each reply on in
+    ''' pieces of the given size (0, whole), as a real line may split it anywhere.
+    ''' </summary>
+    Friend Function InPieces(Of T)(ByVal size As Integer, ByVal action As Func(Of T)) As T
+        Environment.SetEnvironmentVariable("MODEM_CHUNK", size.ToString())
+        Try
+            Return action()
+        Finally
+            Environment.SetEnvironmentVariable("MODEM_CHUNK", Nothing)
+        End Try
+    End Function
+
     Friend Sub Pump(ByVal milliseconds As Integer)
         Dim until As Date = Now.AddMilliseconds(milliseconds)
         Do While Now < until
