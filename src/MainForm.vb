@@ -156,6 +156,7 @@ Public Class MainForm
 
     Private Sub SettingsButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SettingsButton.Click
         SettingsButton.Visible = False ' Скрвыаем кнопку Установить на вкладке Настройки
+        If SerialPort1.IsOpen Then SerialPort1.Close() ' Открытый порт не даст сменить его номер
         SerialPort1.PortName = SettingsNumberPortComboBox.Text ' Устанавливаем выбраный номер порта
         ' The text must be numeric; otherwise CInt throws and nothing in this handler catches it.
         SerialPort1.BaudRate = CInt(SettingsBaudRatePortComboBox.Text) ' Спиводим в числовой формат. Устанавливаем выбраную скорость передачи данных

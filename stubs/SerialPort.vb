@@ -16,7 +16,16 @@ Namespace Global.System.IO.Ports
 
         Public Event DataReceived(ByVal sender As Object, ByVal e As SerialDataReceivedEventArgs)
 
-        Public Property PortName As String = "COM1"
+        Private name As String = "COM1"
+        Public Property PortName As String
+            Get
+                Return name
+            End Get
+            Set(ByVal value As String)
+                If IsOpen Then Throw New InvalidOperationException("The port is open.")
+                name = value
+            End Set
+        End Property
         Public Property BaudRate As Integer = 9600
 
         Private modem As Global.Automanager.Modem

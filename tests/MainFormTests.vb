@@ -33,6 +33,12 @@ Public Class MainFormTests
         Assert.True(WaitFor(Function() form.NewSMSPictureBox.Visible))
         Assert.Equal("Получены новые сообщения", form.StatusBar1.Text)
         Assert.Equal(0, form.TabControl1.SelectedIndex)
+
+        ' The settings of the port opened at the start can be set again.
+        form.TabControl1.SelectedIndex = 3
+        Assert.Empty(Answer(AddressOf form.SettingsButton.PerformClick, "OK"))
+        Assert.True(form.SerialPort1.IsOpen)
+        Assert.Equal(0, form.TabControl1.SelectedIndex)
     End Sub
 
     <Fact>
