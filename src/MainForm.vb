@@ -112,7 +112,7 @@ Public Class MainForm
 
     ''' <summary>
     ''' Appends CR to end the command, drops unsent output from any earlier command, then blocks the
-    ''' UI thread for one second.
+    ''' UI thread for one second. While the port is closed it does nothing.
     ''' </summary>
     Private Sub Dial(ByVal USSDRequest As String)
         ' Посылает запрос на COM-порт
