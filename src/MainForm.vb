@@ -173,7 +173,7 @@ Public Class MainForm
     ''' <summary>
     ''' Closing here matters because SerialPort rejects a PortName change while the port is open.
     ''' </summary>
-    Private Sub SettingsPortComboBox_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles SettingsNumberPortComboBox.SelectedIndexChanged
+    Private Sub SettingsNumberPortComboBox_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles SettingsNumberPortComboBox.SelectedIndexChanged
         SettingsButton.Visible = True ' Отображаем кнопку Установить на вкладке Настройки
         If SerialPort1.IsOpen Then
             SerialPort1.Close() ' Закрываем порт
