@@ -358,15 +358,15 @@ Public Class MainForm
         Dim strTime As String ' В cтроку запишется дата и время SMS
         Dim tmp() As String 'Строка будет иметь
         Dim cleanstr As String
-        Dim numberPort As Integer ' Номера портов SMS-сообщений
+        Dim smscLength As Integer ' Длина данных SMS-центра
 
         Dim i As Integer
 
-        Dim test As ListViewItem
+        Dim smsItem As ListViewItem
 
         For i = 1 To tmpString.Length - 1
 
-            tmp = Split(tmpString(i).ToString, ",")
+            tmp = Split(tmpString(i), ",")
 
             ' Field 1 is the message status; "0" means received unread, which shows the
             ' new-message icon.
@@ -381,10 +381,10 @@ Public Class MainForm
 
             ' The first PDU octet is read as hex, e.g. "07" gives 7. The next line skips those 7
             ' octets plus the 2 hex digits of the count itself: Mid starts at 2 + 7*2 + 1 = 17.
-            numberPort = CInt("&H" & Mid(cleanstr, 1, 2))
-            cleanstr = Mid(cleanstr, 2 + (numberPort) * 2 + 1)
+            smscLength = CInt("&H" & Mid(cleanstr, 1, 2))
+            cleanstr = Mid(cleanstr, 2 + smscLength * 2 + 1)
 
-            test = New ListViewItem
+            smsItem = New ListViewItem
 
             'FF - это наш символ, который определяет длину сообщения смс
             If Mid(cleanstr, 1, 1) = "0" Then
@@ -398,12 +398,12 @@ Public Class MainForm
 
                     ' The message, phone and date decoders all receive the same hex string, which
                     ' starts after the octet tested above.
-                    test.Text = decodmessSh(cleanstr)
-                    test.SubItems.Add(decodphone(strPhone))
-                    test.SubItems.Add(decoddate(strTime))
+                    smsItem.Text = decodmessSh(cleanstr)
+                    smsItem.SubItems.Add(decodphone(strPhone))
+                    smsItem.SubItems.Add(decoddate(strTime))
                     ' Column 3 stores the modem index from field 0; DelSMSButton later passes it
                     ' to AT+CMGD.
-                    test.SubItems.Add(tmp(0))
+                    smsItem.SubItems.Add(tmp(0))
 
                 Catch ex As Exception
                     MsgBox("Ошибка загрузки короткого СМС" & vbCrLf & ex.Message, MsgBoxStyle.Exclamation)
@@ -417,10 +417,10 @@ Public Class MainForm
                 strTime = cleanstr
 
                 Try
-                    test.Text = decodmessLo(cleanstr)
-                    test.SubItems.Add(decodphone(strPhone))
-                    test.SubItems.Add(decoddate(strTime))
-                    test.SubItems.Add(tmp(0))
+                    smsItem.Text = decodmessLo(cleanstr)
+                    smsItem.SubItems.Add(decodphone(strPhone))
+                    smsItem.SubItems.Add(decoddate(strTime))
+                    smsItem.SubItems.Add(tmp(0))
 
                 Catch ex As Exception
                     MsgBox("Ошибка загрузки длинного СМС" & vbCrLf & ex.Message, MsgBoxStyle.Exclamation)
@@ -429,7 +429,7 @@ Public Class MainForm
 
             End If
 
-            RezSMSListView.Items.Add(test)
+            RezSMSListView.Items.Add(smsItem)
 
             strPhone = ""
             strTime = ""
