@@ -32,14 +32,14 @@ Module Functions
         Next
         Return sHex
     End Function
-    Public Function PDUCode(ByVal Bin As String, ByVal TempLeftPos As Integer, ByVal TempRightPos As Integer) As String
+    Public Function PDUCode(ByVal Bin As String, ByVal Octet As Integer, ByVal CharBits As Integer) As String
         Dim sM1 As String = ""
         Dim sM2 As String = ""
         Dim sM As String = ""
         ' Octet i is the low i bits of character i+1 followed by the high 8-i bits of character i.
         ' For i=1 that is character 2's lowest bit, then all 7 bits of character 1.
-        sM1 = Mid(Bin, TempRightPos * TempLeftPos + (TempRightPos - TempLeftPos + 1), TempLeftPos)
-        sM2 = Mid(Bin, TempRightPos * TempLeftPos - TempRightPos + 1, TempRightPos - TempLeftPos + 1)
+        sM1 = Mid(Bin, CharBits * Octet + (CharBits - Octet + 1), Octet)
+        sM2 = Mid(Bin, CharBits * Octet - CharBits + 1, CharBits - Octet + 1)
         sM = sM1 & sM2
         Do Until Len(sM) = 8
             sM = "0" & sM
@@ -82,27 +82,27 @@ Module Functions
 
     Public Function decodingAnsver(ByVal USSDCode As String, ByVal textLong As Integer) As String
 
-        Dim firstPartDecodingMas2 As String = ""
+        Dim decodedText As String = ""
         For i As Integer = 1 To textLong Step 4
             ' textLong counts hex digits, four per UTF-16 unit, so "0041" gives "A".
-            firstPartDecodingMas2 &= ChrW(CInt("&H" & Mid(USSDCode, i, 4)))
+            decodedText &= ChrW(CInt("&H" & Mid(USSDCode, i, 4)))
         Next
 
-        Return firstPartDecodingMas2
+        Return decodedText
 
     End Function
 
     Public Function RSSI(ByVal retStr As String) As Integer
-        ' The reply must contain "^RSSI:", otherwise Str(1) does not exist.
-        Dim Str() As String = Split(retStr, "^RSSI:")
+        ' The reply must contain "^RSSI:", otherwise Parts(1) does not exist.
+        Dim Parts() As String = Split(retStr, "^RSSI:")
         Dim count As Integer
-        If Len(Str(1)) > 2 Then
+        If Len(Parts(1)) > 2 Then
             count = 2
         Else
             count = 1
         End If
 
-        Dim rssi_ As Integer = Integer.Parse(Mid(Str(1), 1, count), System.Globalization.NumberStyles.Integer, System.Globalization.CultureInfo.CurrentCulture)
+        Dim rssi_ As Integer = Integer.Parse(Mid(Parts(1), 1, count), System.Globalization.NumberStyles.Integer, System.Globalization.CultureInfo.CurrentCulture)
         ' Values above 31, such as 99, give 0. Others scale to a percentage, so 18 gives 58.
         If rssi_ > 31 Then
             Return 0
@@ -155,8 +155,7 @@ Module Functions
         textLong = CInt("&H" & Mid(tempmessSh, 1, 2)) * 2
         tempmessSh = Mid(tempmessSh, 1 + 2, textLong)
         ' После этого в блоке , при помощи функции decodingAnsver декодируем нашу строку.
-        Dim textmessSh As String = decodingAnsver(tempmessSh, Len(tempmessSh))
-        Return textmessSh
+        Return decodingAnsver(tempmessSh, Len(tempmessSh))
 
     End Function
 
@@ -179,8 +178,7 @@ Module Functions
         tempmessLo = Mid(tempmessLo, 3 + u)
 
         ' После этого в блоке , при помощи функции decodingAnsver декодируем нашу строку.
-        Dim textmessLo As String = decodingAnsver(tempmessLo, Len(tempmessLo))
-        Return textmessLo
+        Return decodingAnsver(tempmessLo, Len(tempmessLo))
 
     End Function
 
@@ -251,21 +249,19 @@ Module Functions
         Return result
     End Function
 
-    Public Function Encodephone(ByVal Sssphone As String) As String
+    Public Function Encodephone(ByVal phone As String) As String
         Dim i As Integer
-        Dim ssphone As String
         Encodephone = ""
-        ssphone = Sssphone
-        i = Len(ssphone)
-        If (Int(i / 2) <> (i / 2)) Then ssphone = ssphone + "F"
+        i = Len(phone)
+        If (Int(i / 2) <> (i / 2)) Then phone = phone + "F"
         ' "0" & Hex gives two digits only for lengths 1 to 15. For example, "123" gives "0391" +
         ' "21F3".
         Encodephone = Encodephone + "0" + Hex(i)
         Encodephone = Encodephone + "91"
 
         i = 0
-        Do While i < Len(ssphone)
-            Encodephone = Encodephone + ssphone.Chars(i + 1).ToString() + ssphone.Chars(i).ToString()
+        Do While i < Len(phone)
+            Encodephone = Encodephone + phone.Chars(i + 1).ToString() + phone.Chars(i).ToString()
             i = i + 2
         Loop
     End Function
