@@ -53,9 +53,9 @@ Public Class MainForm
         Dim SerialPortList() As String
         SerialPortList = SerialPort.GetPortNames()
 
-        Dim ComList As String
-        For Each ComList In SerialPortList
-            SettingsNumberPortComboBox.Items.Add(ComList)
+        Dim ComName As String
+        For Each ComName In SerialPortList
+            SettingsNumberPortComboBox.Items.Add(ComName)
         Next
 
     End Sub
