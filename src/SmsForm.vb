@@ -45,7 +45,7 @@ Public Class SmsForm
 
     Private Sub SendSMSButton_Click(ByVal sender As Object, ByVal e As EventArgs) Handles SendSMSButton.Click
         Dim stringsms As String
-        Dim p As Double
+        Dim pduLength As Double
         If MainForm.SerialPort1.IsOpen = False Then ' Порт закрыт - сообщение не отправить
             MsgBox("Порт закрыт, сообщение не отправлено", MsgBoxStyle.Exclamation)
             Exit Sub
@@ -57,7 +57,7 @@ Public Class SmsForm
             SendSMSPhoneTextBox.Text = Replace(SendSMSPhoneTextBox.Text, "+", "")
         End If
 
-        stringsms = ("000100" + Encodephone(SendSMSPhoneTextBox.Text.ToString()))
+        stringsms = ("000100" + Encodephone(SendSMSPhoneTextBox.Text))
         stringsms = stringsms + "00"
 
         ' With the "8" this makes the coding byte "08" (stored UCS2) or "18" (class 0, shown on
@@ -87,12 +87,12 @@ Public Class SmsForm
         ' phone digits rounded up to whole octets, 3 more, then 2 per character. An 11-digit
         ' number and 10 characters give 4 + 6 + 3 + 20 = 33.
         If Int(SendSMSPhoneTextBox.TextLength / 2) = SendSMSPhoneTextBox.TextLength / 2 Then
-            p = 4 + (SendSMSPhoneTextBox.TextLength) / 2 + 3 + (SendSMSTextBox.TextLength) * 2
+            pduLength = 4 + (SendSMSPhoneTextBox.TextLength) / 2 + 3 + (SendSMSTextBox.TextLength) * 2
         Else
-            p = 4 + ((SendSMSPhoneTextBox.TextLength) + 1) / 2 + 3 + (SendSMSTextBox.TextLength) * 2
+            pduLength = 4 + ((SendSMSPhoneTextBox.TextLength) + 1) / 2 + 3 + (SendSMSTextBox.TextLength) * 2
         End If
 
-        MainForm.SerialPort1.Write("AT+CMGS=" & (p) & Chr(13))
+        MainForm.SerialPort1.Write("AT+CMGS=" & pduLength & Chr(13))
 
         ' The prompt is not read back; the pause gives the modem time before the message and
         ' Ctrl-Z follow.
