@@ -49,8 +49,7 @@ Module Functions
     Public Function GetBin(ByRef Dec As Double) As String
         Dim Bin As String = ""
         If Dec = 0 Then
-            Bin = "0000000"
-            Return Bin
+            Return "0000000"
         End If
         ' A fraction after halving means the dropped bit was 1. For example, 5 gives 2.5→1, 1→0,
         ' 0.5→1, so "101", padded to "0000101".
